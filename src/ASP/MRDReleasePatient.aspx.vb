@@ -11,6 +11,7 @@ Namespace ASP
     <System.Runtime.CompilerServices.CompilerGlobalScope()>
     Public Class mrd_mrdreleasepatient_aspx
         Inherits Global.MRD_MRDReleasePatient
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' These three are shared by every instance and set only once, by the first instance
@@ -103,8 +104,8 @@ Namespace ASP
             recordLink = __BuildControl__control5()
             parser.AddParsedSubObject(recordLink)
             ' Offset and length into the shared string resource. The three resource chunks on this
-            ' page are contiguous: 0+12554 = 12554, 12554+279 = 12833, and 12833+948 = 13781.
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 12554, True))
+            ' page are contiguous: 0+1568 = 1568, 1568+157 = 1725, and 1725+311 = 2036.
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(0, 1568, True))
             Return head
         End Function
 
@@ -605,7 +606,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    <div id=""divContent"" style=""margin-left: 0%; float: left; margin-top: 5px; width: 100%; overflow-y: auto; height: 470px;"">" & vbCrLf & "                        "))
             grid = __BuildControlgrdBlockPatientList()
             parser.AddParsedSubObject(grid)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(12554, 279, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1568, 157, True))
             saveButton = __BuildControlbtSave()
             parser.AddParsedSubObject(saveButton)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                "))
@@ -666,7 +667,7 @@ Namespace ASP
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        "))
             progress = __BuildControlupdateProgress1()
             parser.AddParsedSubObject(progress)
-            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(12833, 948, True))
+            parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(1725, 311, True))
             searchLabel = __BuildControllblSearch()
             parser.AddParsedSubObject(searchLabel)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                    "))
