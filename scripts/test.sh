@@ -9,7 +9,7 @@ dotnet build tests/Tests.vbproj
 mkdir -p run
 bash scripts/start.sh >run/start.log 2>&1 &
 site=$!
-trap 'kill $site 2>/dev/null; wait $site' EXIT
+trap 'rc=$?; kill $site 2>/dev/null; wait $site || true; exit $rc' EXIT
 for _ in $(seq 180); do
     curl -sf -o /dev/null "http://127.0.0.1:$PORT/Login.aspx" && break
     kill -0 $site 2>/dev/null || { cat run/start.log; exit 1; }

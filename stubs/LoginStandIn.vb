@@ -15,7 +15,7 @@ Public Class LoginStandIn
     End Property
 
     Public Sub ProcessRequest(ByVal context As HttpContext) Implements IHttpHandler.ProcessRequest
-        Dim strUser As String = Convert.ToString(context.Request.Form("txtUser")).Trim()
+        Dim strUser As String = Trim(context.Request.Form("txtUser"))
         If strUser <> "" Then
             context.Session(GenFunction.SessionUserKey) = strUser
             context.Response.Redirect(If(context.Request.QueryString("ReturnUrl"), "~/MRD/MRDReleasePatient.aspx"))
