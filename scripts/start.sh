@@ -4,7 +4,7 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 port=${PORT:-8080}
-fastcgi_port=${FASTCGI_PORT:-9000}
+fastcgi_port=9000
 bash scripts/install.sh
 dotnet build src/App.vbproj
 bash scripts/db.sh
