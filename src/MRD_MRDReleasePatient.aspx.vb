@@ -12,10 +12,10 @@ Partial Public Class MRD_MRDReleasePatient
         If Not IsPostBack Then
             Dim objGen As New GenFunction
             objGen.CheckSession()
-            LoadChartRequstLst()
+            LoadBlockPatientList()
         End If
     End Sub
-    Function LoadChartRequstLst(Optional ByVal fromSave As String = "") As Boolean
+    Function LoadBlockPatientList(Optional ByVal fromSave As String = "") As Boolean
         Dim dtResult As New DataTable
         Dim objDALMRDBlockPatient As New MRDBlockPatientBLL
         Try
@@ -89,7 +89,7 @@ Partial Public Class MRD_MRDReleasePatient
             ' warning appears only if that call returns True.
             If objDALMRDBlockPatient.SaveReleasePatient(lstMRDReleasePatientDto) Then
                 If iReleaseCount > 0 Then
-                    LoadChartRequstLst("Y")
+                    LoadBlockPatientList("Y")
                     RunScript("ShowSuccess('Data Updated successfully')")
                 Else
                     RunScript("ShowError('Warning','Patient not selected');")
