@@ -16,7 +16,7 @@ Partial Public Class MRD_MRDReleasePatient
         End If
     End Sub
     Function LoadBlockPatientList(Optional ByVal fromSave As String = "") As Boolean
-        Dim dtResult As New DataTable
+        Dim dtResult As DataTable
         Dim objDALMRDBlockPatient As New MRDBlockPatientBLL
         Try
             dtResult = objDALMRDBlockPatient.GetBlockPatientforRelease()
@@ -73,10 +73,10 @@ Partial Public Class MRD_MRDReleasePatient
         Try
             For Each gvrow In grdBlockPatientList.Rows
                 Dim objReleasePatientDTO As New MRDReleasePatientDto
-                Dim chkBoxRecall As New System.Web.UI.HtmlControls.HtmlInputCheckBox
+                Dim chkBoxRelease As System.Web.UI.HtmlControls.HtmlInputCheckBox
                 Dim objGen As New GenFunction
-                chkBoxRecall = gvrow.FindControl("chkRelease")
-                If chkBoxRecall.Checked = True Then
+                chkBoxRelease = gvrow.FindControl("chkRelease")
+                If chkBoxRelease.Checked = True Then
                     objReleasePatientDTO.BPC_BLNO = CType(gvrow.FindControl("hidBLKNO"), System.Web.UI.HtmlControls.HtmlInputHidden).Value.Trim
                     objReleasePatientDTO.BPC_OUCODE = CType(gvrow.FindControl("hiOutletCode"), System.Web.UI.HtmlControls.HtmlInputControl).Value.Trim
                     ' The label text must be in dd/MM/yyyy form to convert.
